@@ -327,7 +327,7 @@ Public Class Form1
         BlokA = (Val("&H" + txtPICode.Text)) And 65535
 
         M = Month(Now)
-        L = Day(Now)
+        L = DateAndTime.Day(Now)
         J = Year(Now) - 1900
         H = Hour(Now)
         S = Minute(Now)

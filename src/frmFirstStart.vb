@@ -1,0 +1,3 @@
+Public Class frmFirstStart
+
+End Class
