@@ -20,8 +20,7 @@ Module Harness
     ''' and an empty port; the clock, bank and PS timers are then stopped, so that only the test
     ''' sends.
     ''' </summary>
-    Function Start(Optional Settings As Boolean = True, Optional Alternating As String = "FALSE") As Form1
-        File.Delete(Ini)
+    Function Start(Optional Settings As Boolean = True) As Form1
         If Settings Then File.WriteAllText(Ini, $"""Cislo portu"",1
 ""Parametry portu"",""4800,N,8,1""
 ""PI code"",""23A5""
@@ -29,7 +28,7 @@ Module Harness
 ""PS2 code"",""ONE""
 ""Traffic PS code"",""TRAFFIC""
 ""Weather PS code"",""WEATHER""
-""PS1/PS2 Auto Alternating"",#{Alternating}#
+""PS1/PS2 Auto Alternating"",#FALSE#
 ""PTY code"",""10""
 ""MS code"",""1""
 ""DI code"",""1""
@@ -47,6 +46,7 @@ Module Harness
         File.WriteAllBytes(Port, {})
         Seen.Clear()
         Answer = Nothing
+        If Closer IsNot Nothing Then Closer.Stop()
         Closer = New Timer With {.Interval = 100}
         Closer.Start()
         Dim F As New Form1
@@ -72,10 +72,15 @@ Module Harness
         File.WriteAllBytes(Port, {})
     End Function
 
-    ''' <summary>Fires a timer's Tick as the running timer does.</summary>
-    Sub Tick(ByVal T As Timer)
-        GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(T, {EventArgs.Empty})
+    ''' <summary>Raises an event as its source does (a timer's Tick, a field's Leave), through On + its name.</summary>
+    Sub Raise(ByVal Source As Object, ByVal EventName As String, Optional ByVal E As EventArgs = Nothing)
+        Source.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Source, {If(E, EventArgs.Empty)})
     End Sub
+
+    ''' <summary>The text of a message box.</summary>
+    Function Message(ByVal Box As Form) As String
+        Return Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box)
+    End Function
 
     ''' <summary>Bit Bit of Count bytes from First, read as 26-bit blocks.</summary>
     Function Blocks(ByVal Data As Byte(), ByVal First As Integer, ByVal Count As Integer, Optional ByVal Bit As Integer = 0) As Long()
