@@ -706,6 +706,7 @@ Partial Class Form1
         Me.TextBoxBankRT.ReadOnly = True
         Me.TextBoxBankRT.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxBankRT.Size = New System.Drawing.Size(350, 100)
+        Me.TextBoxBankRT.Text = "EC 2005 RDS Encoder"
         '
         'btnOpenBank
         '

@@ -2,7 +2,7 @@
 ''' Data that Form1's senders share: the port's name and settings, the check-word table and offset
 ''' words of the RDS blocks, the groups, and the bytes built from them for the encoder.
 ''' </summary>
-Partial Module Module1
+Module Module1
 
     Public COMSTRING As String
     Public ParametryPortu As String
