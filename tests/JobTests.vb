@@ -25,6 +25,10 @@ Public Class JobTests
         Assert.IsType(Of frmFirstStart)(Seen(0))
         Assert.False(F.txtPICode.ReadOnly)
         Assert.True(F.btnSEND.Visible)
+        ' With no bank, the bank timer sends the bank box's own line.
+        Sent()
+        Raise(F.TimerRT, "Tick")
+        Assert.Equal("EC 2005 RDS Encoder", RTOf(Sent(), 5).TrimEnd())
         F.Close()
     End Sub
 
