@@ -217,10 +217,6 @@ Partial Class Form1
         '
         Me.mnuAbout.Text = "&About"
         '
-        'ImageList1
-        '
-        Me.ImageList1.ImageSize = New System.Drawing.Size(16, 16)
-        '
         'TimerTime
         '
         Me.TimerTime.Enabled = True
@@ -259,7 +255,6 @@ Partial Class Form1
         'noteProcess
         '
         Me.noteProcess.StartInfo.FileName = "notepad.exe"
-        Me.noteProcess.SynchronizingObject = Me
         '
         'btnSEND
         '
