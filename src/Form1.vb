@@ -1618,6 +1618,7 @@ Error1:
 
         pdialog.Document = PrintDocument1
         yesorno = pdialog.ShowDialog()
+        PrintDocument1.PrintController = New StandardPrintController
 
         'If yesorno the user wants to print,call the Print method
         If yesorno = DialogResult.OK Then

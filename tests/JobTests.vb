@@ -240,6 +240,17 @@ Public Class JobTests
         Dim F = Start()
         Dim Pages = 0
         AddHandler F.PrintDocument1.PrintPage, Sub() Pages = Pages + 1
+        ' The preview draws the page, and a print after it still makes the PDF.
+        Answer = Sub(D)
+                     For I = 1 To 50
+                         If Pages > 0 Then Exit For
+                         Application.DoEvents()
+                         Threading.Thread.Sleep(100)
+                     Next
+                     D.Close()
+                 End Sub
+        F.cmdPrintPreview.PerformClick()
+        Assert.Equal(1, Pages)
         Dim Pdfs = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim Old = If(Directory.Exists(Pdfs), Directory.GetFiles(Pdfs), {})
         Answer = Sub(D) D.AcceptButton.PerformClick()
@@ -254,17 +265,6 @@ Public Class JobTests
         Dim Text = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{Pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Matches("PI code +23A5", Text)
         Assert.Contains(Bank, Text)
-        ' The preview draws the same page.
-        Answer = Sub(D)
-                     For I = 1 To 50
-                         If Pages > 1 Then Exit For
-                         Application.DoEvents()
-                         Threading.Thread.Sleep(100)
-                     Next
-                     D.Close()
-                 End Sub
-        F.cmdPrintPreview.PerformClick()
-        Assert.Equal(2, Pages)
         F.Close()
     End Sub
 
