@@ -1088,6 +1088,7 @@ Public Class Form1
 ' Any read error lands here, including a missing file. Values read before the error stay in the
 ' form, and FirstStart makes Form1_Load show the first-start dialog.
 Error1:
+        FileClose(IniFile)
         PortNo = 1
         FirstStart = True
     End Sub
@@ -1748,7 +1749,8 @@ Error1:
 
     Private Sub TimerRT_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRT.Tick
         ' Sends bank line NoRT, cut to 64 characters, with accents removed. NoRT then points at
-        ' the next line and wraps to 0 after the last one.
+        ' the next line and wraps to 0 after the last one. An empty bank has no line to send.
+        If UBound(TextBoxBankRT.Lines) < 0 Then Exit Sub
         RT = RemoveDiacriticMarks(Strings.Left(TextBoxBankRT.Lines(NoRT), 64))
 
         NoRT = NoRT + 1
@@ -1943,7 +1945,8 @@ Error1:
 
         ' Sends the next non-blank 8-character piece. After the last piece NforPS wraps to 1; with
         ' 16 characters it alternates between 1 and 2. Callers reset NforPS to 1 when RT changes,
-        ' so new text starts at its first piece.
+        ' so new text starts at its first piece. A blank RT has no such piece, so nothing is sent.
+        If Trim(Osmice) = "" Then Exit Sub
         Do
             PS = Mid(Osmice, NforPS * 8 - 7, 8)
             NforPS = IIf(NforPS >= Int(Len(Osmice) / 8), 1, NforPS + 1)

@@ -164,6 +164,12 @@ Public Class JobTests
             Raise(F.TimerRT, "Tick")
             Assert.Equal(Line, RTOf(Sent(), 5).TrimEnd())
         Next
+        ' An empty bank has no line to send.
+        File.WriteAllText(Other, "")
+        Seen.Clear()
+        F.btnOpenBank.PerformClick()
+        Raise(F.TimerRT, "Tick")
+        Assert.Empty(Sent())
         F.Close()
     End Sub
 
@@ -195,6 +201,12 @@ Public Class JobTests
             Assert.Equal(228, Data(4))
             Assert.Equal(Piece, PSOf(Data, 5))
         Next
+        ' A blank RT has no piece: the tick sends nothing, and ends (a timeout, not a hang, if not).
+        F.txtInstantRT.Text = ""
+        F.btnInstantRT.PerformClick()
+        Sent()
+        Assert.True(Threading.Tasks.Task.Run(Sub() Raise(F.TimerRTPS, "Tick")).Wait(5000))
+        Assert.Empty(Sent())
         F.Close()
     End Sub
 
@@ -211,6 +223,12 @@ Public Class JobTests
         Assert.True(F.chkPSAlternate.Checked)
         Assert.Empty(Seen)
         F.Close()
+        ' An older file with fewer entries: the first start shows, and closing saves all entries.
+        File.WriteAllLines(Ini, File.ReadAllLines(Ini).Take(4))
+        F = Start(False)
+        Assert.IsType(Of frmFirstStart)(Seen(0))
+        F.Close()
+        Assert.Equal(20, File.ReadAllLines(Ini).Length)
     End Sub
 
     <Fact> Sub ExitEndsTrafficAndSaves()
