@@ -1749,7 +1749,8 @@ Error1:
 
     Private Sub TimerRT_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRT.Tick
         ' Sends bank line NoRT, cut to 64 characters, with accents removed. NoRT then points at
-        ' the next line and wraps to 0 after the last one. An empty bank has no line to send.
+        ' the next line and wraps to 0 after the last one.
+        ' An empty bank has no line to send.
         If UBound(TextBoxBankRT.Lines) < 0 Then Exit Sub
         RT = RemoveDiacriticMarks(Strings.Left(TextBoxBankRT.Lines(NoRT), 64))
 
@@ -1945,7 +1946,8 @@ Error1:
 
         ' Sends the next non-blank 8-character piece. After the last piece NforPS wraps to 1; with
         ' 16 characters it alternates between 1 and 2. Callers reset NforPS to 1 when RT changes,
-        ' so new text starts at its first piece. A blank RT has no such piece, so nothing is sent.
+        ' so new text starts at its first piece.
+        ' A blank RT has no such piece, so nothing is sent.
         If Trim(Osmice) = "" Then Exit Sub
         Do
             PS = Mid(Osmice, NforPS * 8 - 7, 8)
