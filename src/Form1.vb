@@ -64,7 +64,7 @@ Public Class Form1
     End Function
 
 
-    Private Function GenerujGrupu(ByVal BlokA As Long, _
+    Private Sub GenerujGrupu(ByVal BlokA As Long, _
                     ByVal BlokB As Long, _
                     ByVal BlokC As Long, _
                     ByVal BlokD As Long, _
@@ -75,9 +75,9 @@ Public Class Form1
         PoleGrup(N, 3) = PocitejBlok(BlokC, C)
         PoleGrup(N, 4) = PocitejBlok(BlokD, D)
 
-    End Function
+    End Sub
 
-    Private Function GenerujGrupuTXT(ByVal BlokA As Long, _
+    Private Sub GenerujGrupuTXT(ByVal BlokA As Long, _
                     ByVal BlokB As Long, _
                     ByVal BlokC As Long, _
                     ByVal BlokD As Long, _
@@ -88,9 +88,9 @@ Public Class Form1
         PoleGrupTXT(N, 3) = PocitejBlok(BlokC, C)
         PoleGrupTXT(N, 4) = PocitejBlok(BlokD, D)
 
-    End Function
+    End Sub
 
-    Private Function GenerujGrupuTime(ByVal BlokA As Long, _
+    Private Sub GenerujGrupuTime(ByVal BlokA As Long, _
                     ByVal BlokB As Long, _
                     ByVal BlokC As Long, _
                     ByVal BlokD As Long, _
@@ -101,7 +101,7 @@ Public Class Form1
         PoleGrupTime(N, 3) = PocitejBlok(BlokC, C)
         PoleGrupTime(N, 4) = PocitejBlok(BlokD, D)
 
-    End Function
+    End Sub
     ''' <summary>
     ''' Builds eight PS groups from the station name, PI, MS, PTY, TP, DI and up to seven AFs.
     ''' Groups 1-4 and groups 5-8 differ only in one bit of block B. Each group carries two PS
@@ -111,7 +111,6 @@ Public Class Form1
     Private Sub VyplnPoleGrup()
 
         Dim BlokA, BlokB, BlokC, BlokD As Long
-        Dim VysledekGenerace As Byte
         Dim PocetAF As Byte = 0
 
         ' PocetAF counts filled boxes, but the values are read from AF1, AF2 and onward by
@@ -143,7 +142,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 1, 1)) * 256 + Asc(Mid(PS, 2, 1))
 
         ' Generace první skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 1)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 1)
 
         ' posunutí BlokB
         BlokB = BlokB + 1
@@ -156,7 +155,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 3, 1)) * 256 + Asc(Mid(PS, 4, 1))
 
         ' Generace druhé skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 2)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 2)
 
         ' posunutí BlokB
         BlokB = BlokB + 1
@@ -170,7 +169,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 5, 1)) * 256 + Asc(Mid(PS, 6, 1))
 
         ' Generace třetí skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 3)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 3)
 
         ' posunutí BlokB
         BlokB = BlokB + 1 + (Val(txtDI.Text) * 4)
@@ -184,7 +183,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 7, 1)) * 256 + Asc(Mid(PS, 8, 1))
 
         ' Generace čtvrté skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 4)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 4)
 
         ' The second set adds TP*16 to block B, so bit 4 equals TP only in groups 5-8.
         ' GenerujRDSData sends both sets side by side.
@@ -202,7 +201,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 1, 1)) * 256 + Asc(Mid(PS, 2, 1))
 
         ' Generace páté skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 5)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 5)
 
         ' posunutí BlokB
         BlokB = BlokB + 1
@@ -215,7 +214,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 3, 1)) * 256 + Asc(Mid(PS, 4, 1))
 
         ' Generace šesté skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 6)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 6)
 
         ' posunutí BlokB
         BlokB = BlokB + 1
@@ -229,7 +228,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 5, 1)) * 256 + Asc(Mid(PS, 6, 1))
 
         ' Generace sedme skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 7)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 7)
 
         ' posunutí BlokB
         BlokB = BlokB + 1 + (Val(txtDI.Text) * 4)
@@ -243,7 +242,7 @@ Public Class Form1
         BlokD = Asc(Mid(PS, 7, 1)) * 256 + Asc(Mid(PS, 8, 1))
 
         ' Generace osme skupiny
-        VysledekGenerace = GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 8)
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 8)
 
     End Sub
 
@@ -257,7 +256,6 @@ Public Class Form1
 
 
         Dim BlokA, BlokB, BlokC, BlokD As Long
-        Dim VysledekGenerace As Byte
 
         ' RT must be at most 64 characters, otherwise Space gets a negative count. An RT of
         ' Nothing pads to 64 spaces.
@@ -280,7 +278,7 @@ Public Class Form1
             BlokD = Asc(Mid(RT, 4 * J + 3, 1)) * 256 + Asc(Mid(RT, 4 * J + 4, 1))
 
             ' Generace x-té skupiny
-            VysledekGenerace = GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, J + 1)
+            GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, J + 1)
 
         Next
 
@@ -298,7 +296,7 @@ Public Class Form1
             BlokD = Asc(Mid(RT, 4 * J + 3, 1)) * 256 + Asc(Mid(RT, 4 * J + 4, 1))
 
             ' Generace x-té skupiny
-            VysledekGenerace = GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, J + 1 + 2 ^ 4)
+            GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, J + 1 + 2 ^ 4)
 
         Next
 
@@ -315,7 +313,6 @@ Public Class Form1
     Private Sub VyplnPoleGrupCasu()
 
         Dim BlokA, BlokB, BlokC, BlokD As Long
-        Dim VysledekGenerace As Byte
         Dim L, H, M, S As Byte
         Dim MJD As Long
         Dim J As Integer
@@ -349,10 +346,10 @@ Public Class Form1
         BlokD = S * 64 + ((H And &HF) * &H1000)
 
         ' Generace x-té skupiny
-        VysledekGenerace = GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1)
+        GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1)
 
         ' Generace x-té skupiny
-        VysledekGenerace = GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 2)
+        GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 2)
 
     End Sub
 
