@@ -261,7 +261,6 @@ Public Class Form1
         ' Nothing pads to 64 spaces.
         RT = RT + Space(64 - Len(RT))
         ' 1st part of RT
-        RT = RT + Space(64 - Len(RT))
 
         ' Blok A
         BlokA = (Val("&H" + txtPICode.Text)) And 65535
@@ -302,7 +301,6 @@ Public Class Form1
 
         ' Removes the padding again, so RT still holds the text that UpravujOsmice splits into PS
         ' pieces.
-        RT = RTrim(RT)
         RT = RTrim(RT)
     End Sub
 
