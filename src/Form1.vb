@@ -311,7 +311,7 @@ Public Class Form1
     Private Sub VyplnPoleGrupCasu()
 
         Dim BlokA, BlokB, BlokC, BlokD As Long
-        Dim L, H, M, S As Byte
+        Dim L, H, M, Min As Byte
         Dim MJD As Long
         Dim J As Integer
         Dim G As Byte
@@ -325,7 +325,7 @@ Public Class Form1
         L = DateAndTime.Day(Now)
         J = Year(Now) - 1900
         H = Hour(Now)
-        S = Minute(Now)
+        Min = Minute(Now)
 
         ' January and February count as months 13 and 14 of the previous year, so the date formula
         ' stays linear.
@@ -341,7 +341,7 @@ Public Class Form1
         BlokC = ((H And &H10) / &H10) + ((MJD And 32767) * 2)
 
         ' Blok D
-        BlokD = S * 64 + ((H And &HF) * &H1000)
+        BlokD = Min * 64 + ((H And &HF) * &H1000)
 
         ' Generace x-té skupiny
         GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1)
@@ -1094,35 +1094,35 @@ Error1:
     ''' </summary>
     Sub UlozActual()
 
-        Dim IniFile As Integer = FreeFile()
+        Dim ExportFile As Integer = FreeFile()
 
-        FileOpen(IniFile, "C:\EC2005Param.TXT", OpenMode.Output)
+        FileOpen(ExportFile, "C:\EC2005Param.TXT", OpenMode.Output)
 
 
-        WriteLine(IniFile, "Melrodex Audio EC 2005 RDS Encoder Parameters List")
-        WriteLine(IniFile, "Port Number", TAB(25), PortNo)
+        WriteLine(ExportFile, "Melrodex Audio EC 2005 RDS Encoder Parameters List")
+        WriteLine(ExportFile, "Port Number", TAB(25), PortNo)
         If PortNo > 2 Then
-            WriteLine(IniFile, "(Probably Melrodex USB->RS232 Driver Installed in System)")
+            WriteLine(ExportFile, "(Probably Melrodex USB->RS232 Driver Installed in System)")
         End If
-        WriteLine(IniFile, "Port Parameters", TAB(25), ParametryPortu)
-        WriteLine(IniFile, "PS Code", TAB(25), txtPscode.Text)
-        WriteLine(IniFile, "PI code", TAB(25), txtPICode.Text)
-        WriteLine(IniFile, "PTY code", TAB(25), txtPTY.Text)
-        WriteLine(IniFile, "MS code", TAB(25), txtMS.Text)
-        WriteLine(IniFile, "DI code", TAB(25), txtDI.Text)
-        WriteLine(IniFile, "TP code", TAB(25), txtTP.Text)
-        WriteLine(IniFile, "PS2 code", TAB(25), txtPS2.Text)
-        WriteLine(IniFile, "AF1 ", TAB(25), txtAF1.Text)
-        WriteLine(IniFile, "AF2 ", TAB(25), txtAF2.Text)
-        WriteLine(IniFile, "AF3 ", TAB(25), txtAF3.Text)
-        WriteLine(IniFile, "AF4 ", TAB(25), txtAF4.Text)
-        WriteLine(IniFile, "AF5 ", TAB(25), txtAF5.Text)
-        WriteLine(IniFile, "AF6 ", TAB(25), txtAF6.Text)
-        WriteLine(IniFile, "AF7 ", TAB(25), txtAF7.Text)
-        WriteLine(IniFile, "Text TA0", TAB(25), txtTA0.Text)
-        WriteLine(IniFile, "Text TA1", TAB(25), txtTA1.Text)
+        WriteLine(ExportFile, "Port Parameters", TAB(25), ParametryPortu)
+        WriteLine(ExportFile, "PS Code", TAB(25), txtPscode.Text)
+        WriteLine(ExportFile, "PI code", TAB(25), txtPICode.Text)
+        WriteLine(ExportFile, "PTY code", TAB(25), txtPTY.Text)
+        WriteLine(ExportFile, "MS code", TAB(25), txtMS.Text)
+        WriteLine(ExportFile, "DI code", TAB(25), txtDI.Text)
+        WriteLine(ExportFile, "TP code", TAB(25), txtTP.Text)
+        WriteLine(ExportFile, "PS2 code", TAB(25), txtPS2.Text)
+        WriteLine(ExportFile, "AF1 ", TAB(25), txtAF1.Text)
+        WriteLine(ExportFile, "AF2 ", TAB(25), txtAF2.Text)
+        WriteLine(ExportFile, "AF3 ", TAB(25), txtAF3.Text)
+        WriteLine(ExportFile, "AF4 ", TAB(25), txtAF4.Text)
+        WriteLine(ExportFile, "AF5 ", TAB(25), txtAF5.Text)
+        WriteLine(ExportFile, "AF6 ", TAB(25), txtAF6.Text)
+        WriteLine(ExportFile, "AF7 ", TAB(25), txtAF7.Text)
+        WriteLine(ExportFile, "Text TA0", TAB(25), txtTA0.Text)
+        WriteLine(ExportFile, "Text TA1", TAB(25), txtTA1.Text)
 
-        FileClose(IniFile)
+        FileClose(ExportFile)
 
     End Sub
 
@@ -1439,8 +1439,8 @@ Error1:
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim FFe = New frmSplash
-        FFe.Show()
+        Dim MySplash = New frmSplash
+        MySplash.Show()
         PortNo = 1
 
         ' Settings load first, because COMSTRING below is built from the PortNo they set.
@@ -1503,8 +1503,8 @@ Error1:
         txtActualPS.Text = txtPscode.Text
 
         If FirstStart = True Then
-            Dim FF = New frmFirstStart
-            FF.ShowDialog()
+            Dim MyFirstStart = New frmFirstStart
+            MyFirstStart.ShowDialog()
             TimerRT.Enabled = False
             TimerRTPS.Enabled = False
             TimerTime.Enabled = False
@@ -1517,7 +1517,7 @@ Error1:
 
         Sleep(10)
 
-        FFe.Hide()
+        MySplash.Hide()
         ' With TP 0 the traffic buttons are hidden; their menu items stay.
         If txtTP.Text = 0 Then
             TA1.Visible = False
@@ -1711,20 +1711,20 @@ Error1:
     Private Sub CtiBanku(ByVal Jmeno As String)
 
         Dim Line As String
-        Dim IniFile As Integer = FreeFile()
+        Dim BankFile As Integer = FreeFile()
         Try
             ' Open file. 
-            FileOpen(IniFile, Jmeno, OpenMode.Input)
+            FileOpen(BankFile, Jmeno, OpenMode.Input)
             TextBoxBankRT.Text = ""
 
             ' Loop until end of file <CTRL Z>. 
-            Do While Not EOF(IniFile)
-                Line = LineInput(IniFile)
+            Do While Not EOF(BankFile)
+                Line = LineInput(BankFile)
                 ' Read data into a control. 
                 If Line <> "" Then
                     ' Blank lines are skipped, and no line break follows the last line. Lines
                     ' therefore holds only text lines, and NoRT never selects an empty entry.
-                    If Not EOF(IniFile) Then
+                    If Not EOF(BankFile) Then
                         ' Append data if not at end of file. 
                         Line = Line + vbCrLf
                     End If
@@ -1735,7 +1735,7 @@ Error1:
             ' If file does not exist, just pass
             ' Leave the data as is.
         Finally
-            FileClose(IniFile)
+            FileClose(BankFile)
             ' Close file whether we encountered error or not.
         End Try
 
