@@ -1,4 +1,4 @@
-''' <summary>The rules the jobs rest on: check words, the PS groups' blocks, the field checks and accents.</summary>
+''' <summary>The rules the features rest on: check words, the PS groups' blocks, the field checks and accents.</summary>
 Public Class RuleTests
 
     ''' <summary>What a receiver finds for a block: its remainder by the RDS generator x^10+x^8+x^7+x^5+x^4+x^3+1.</summary>

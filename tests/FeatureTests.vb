@@ -1,8 +1,8 @@
 ''' <summary>
-''' One test a job, each through Form1 as the program makes it: its buttons, menus and timers,
+''' One test a feature, each through Form1 as the program makes it: its buttons, menus and timers,
 ''' read back from the port, the files it writes and the fields it changes.
 ''' </summary>
-Public Class JobTests
+Public Class FeatureTests
 
     Private ReadOnly Preamble As Byte() = {0, 0, 0, 0}
 
